@@ -167,7 +167,9 @@ Partial Friend Class frmMain
         If m_bPrinterDPIChecked = False Then
             m_bPrinterDPIChecked = True
             ' A new PrintDocument reads the system default printer's settings, not the ones chosen
-            ' in the print dialog.
+            ' in the print dialog. Listing the printers first makes Mono read them anew: it keeps
+            ' no default resolution for a printer that it has read before.
+            Dim printers As PrinterSettings.StringCollection = PrinterSettings.InstalledPrinters
             Using printDoc As New PrintDocument()
                 Try
                     Dim printerDPI As Integer = printDoc.DefaultPageSettings.PrinterResolution.X
@@ -252,6 +254,85 @@ Partial Friend Class frmMain
     End Sub
 
     ''' <summary>
+    ''' Draws the chosen patch for one feed: bars parallel to the edge that the scanner feeds first,
+    ''' 0.20 in wide (W) or 0.08 in narrow (N) with 0.08 in gaps. The Portrait call also draws the
+    ''' sheet's text and the barcode. Returns the message to show, or Nothing when all is drawn.
+    ''' </summary>
+    Private Function PrintPatchCode(ByVal e As PrintPageEventArgs, ByVal pageOrientation As Orientation) As String
+        Dim converter As New PatchCodeConverter()
+        Dim patch As PatchCode
+        Try
+            patch = CType(converter.ConvertFrom(cboPatch.Text), PatchCode)
+        Catch exc As ArgumentOutOfRangeException
+            Return exc.Message
+        End Try
+
+        Dim bars As String = ""
+        Select Case patch
+            Case PatchCode.PatchI
+                bars = "WWNN"
+            Case PatchCode.PatchII
+                bars = "WNNW"
+            Case PatchCode.PatchIII
+                bars = "WNWN"
+            Case PatchCode.PatchIV
+                bars = "NWWN"
+            Case PatchCode.PatchVI
+                bars = "NNWW"
+            Case PatchCode.PatchT
+                bars = "NWNW"
+        End Select
+
+        Dim bounds As Rectangle = e.MarginBounds
+        Dim offset As Single = 0
+        For Each bar As Char In bars
+            Dim barWidth As Single = If(bar = "W"c, 20, 8)
+            If pageOrientation = Orientation.Portrait Then
+                e.Graphics.FillRectangle(Brushes.Black, bounds.Left + 100, bounds.Top + offset, bounds.Width - 100, barWidth)
+            Else
+                e.Graphics.FillRectangle(Brushes.Black, bounds.Left + offset, bounds.Top + 100, barWidth, bounds.Height - 100)
+            End If
+            offset += barWidth + 8
+        Next
+
+        If pageOrientation = Orientation.Landscape Then
+            ' Turned to read upward along the bars, beside them.
+            e.Graphics.TranslateTransform(bounds.Left + 100, bounds.Bottom)
+            e.Graphics.RotateTransform(-90)
+            Dim y As Single = 0
+            Dim printer As New Printer(e.Graphics, (bounds.Height - 100) / 2.0!)
+            printer.PrintCenter(My.Resources.strLandscapeFeed, m_font10, y)
+            e.Graphics.ResetTransform()
+        Else
+            Dim y As Single = bounds.Top + 100
+            Dim printer As New Printer(e.Graphics, bounds.Left + bounds.Width / 2.0!)
+            printer.PrintCenter(CStr(converter.ConvertTo(patch, GetType(String))), m_font16BoldItalic, y)
+            printer.PrintCenter(My.Resources.strSeparatorSheetDescription, m_font14, y)
+            printer.PrintCenter(My.Resources.strNewDocumentFollows, m_font12, y)
+            printer.PrintCenter(My.Resources.strPortraitFeed, m_font10, y)
+
+            Dim footerY As Single = bounds.Bottom - m_font8.GetHeight(e.Graphics)
+            Dim footer As New Printer(e.Graphics, bounds.Right)
+            footer.PrintRight(String.Format(My.Resources.strPrintedOn, Date.Today.ToShortDateString()), m_font8, footerY)
+
+            If barcode.Caption <> "" Then
+                printer.PrintCenter(My.Resources.strBarcodeCaption, m_font12, y)
+                Try
+                    Using picture As Image = barcode.Picture
+                        e.Graphics.DrawImage(picture, bounds.Left + (bounds.Width - BARCODE_WIDTH) / 2.0!, y, BARCODE_WIDTH, BARCODE_HEIGHT)
+                    End Using
+                Catch exc As ArgumentException
+                    ' Dropped, so that the preview drawn again while the message is open, and
+                    ' later sheets, show the message only once for the text that was typed.
+                    SetBarcodeCaption(String.Empty)
+                    Return exc.Message
+                End Try
+            End If
+        End If
+        Return Nothing
+    End Function
+
+    ''' <summary>
     ''' Returns hundredths of an inch. 1440 twips gives 100.
     ''' </summary>
     Private Function TwipsToInches(ByVal twips As Single) As Single
@@ -289,6 +370,8 @@ Partial Friend Class frmMain
                 m_nPageTotal = 1
                 m_nCurrentPage = 1
                 Try
+                    ' Mono's preview leaves its own controller on the document; this one prints.
+                    printDocument.PrintController = New StandardPrintController()
                     printDocument.Print()
                 Finally
                     ' This is reset in Finally so that later preview renders do not paginate, even

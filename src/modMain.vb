@@ -1,0 +1,7 @@
+Module modMain
+
+    Public Sub Main()
+        Application.Run(New frmMain())
+    End Sub
+
+End Module

@@ -7,7 +7,8 @@ OUT=${1:-/tmp/galtarix-printer.out}
 command -v cupsd >/dev/null || DEBIAN_FRONTEND=noninteractive apt-get install -y cups
 if ! grep -q '^FileDevice Yes' /etc/cups/cups-files.conf; then
   echo 'FileDevice Yes' >> /etc/cups/cups-files.conf
-  pkill -x cupsd && sleep 1 || true
+  pkill -x cupsd || true
+  while pgrep -x cupsd >/dev/null; do sleep 1; done
 fi
 pgrep -x cupsd >/dev/null || cupsd
 until lpstat -r | grep -q 'scheduler is running'; do sleep 1; done

@@ -1,5 +1,3 @@
-Imports System.ComponentModel
-
 Public Class PatchCodeConverterTests
 
     ' J10: every name converts to its value and back.

@@ -347,7 +347,7 @@ Partial Friend Class frmMain
     End Function
 
     Private Function InchesToPixels(ByVal inches As Single, ByVal dpi As Single) As Single
-        Return inches * 100 / dpi
+        Return inches * dpi / 100
     End Function
 
     Private Function PixelsToInches(ByVal pixels As Single, ByVal dpi As Single) As Single

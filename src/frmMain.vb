@@ -12,12 +12,12 @@ Partial Friend Class frmMain
     ''' These fonts are owned by the form and disposed in Dispose, so callers must not dispose them
     ''' after drawing.
     ''' </summary>
-    Dim m_font8 As New Font("Arial", 8.0!)
-    Dim m_font10 As New Font("Arial", 10.0!)
-    Dim m_font12 As New Font("Arial", 12.0!)
-    Dim m_font14 As New Font("Arial", 14.0!)
-    Dim m_font16 As New Font("Arial", 16.0!)
-    Dim m_font16BoldItalic As New Font("Arial", 16.0!, FontStyle.Bold Or FontStyle.Italic)
+    Dim m_font8 As New Font(g_strFontName, 8.0!)
+    Dim m_font10 As New Font(g_strFontName, 10.0!)
+    Dim m_font12 As New Font(g_strFontName, 12.0!)
+    Dim m_font14 As New Font(g_strFontName, 14.0!)
+    Dim m_font16 As New Font(g_strFontName, 16.0!)
+    Dim m_font16BoldItalic As New Font(g_strFontName, 16.0!, FontStyle.Bold Or FontStyle.Italic)
 	
     Private Const c_strApplicationName As String = "Galtarix Separator Sheet Utility"
 
@@ -118,12 +118,12 @@ Partial Friend Class frmMain
         barcode.Style = BarcodLib.StyleConstants.bsUPCE
 
         cboPatch.Items.Clear()
-        cboPatch.Items.Add("Patch T")
-        cboPatch.Items.Add("Patch I")
-        cboPatch.Items.Add("Patch II")
-        cboPatch.Items.Add("Patch III")
-        cboPatch.Items.Add("Patch IV")
-        cboPatch.Items.Add("Patch VI")
+        cboPatch.Items.Add(g_strPatchT)
+        cboPatch.Items.Add(g_strPatch1)
+        cboPatch.Items.Add(g_strPatch2)
+        cboPatch.Items.Add(g_strPatch3)
+        cboPatch.Items.Add(g_strPatch4)
+        cboPatch.Items.Add(g_strPatch6)
 
         ' Setting the index raises SelectedIndexChanged, which invalidates the preview.
         cboPatch.SelectedIndex = 0
@@ -191,7 +191,7 @@ Partial Friend Class frmMain
             e.Graphics.PageUnit = GraphicsUnit.Inch
             e.Graphics.PageScale = 0.01F
 
-            Dim textFont As New Font("Arial", 48, FontStyle.Bold)
+            Dim textFont As New Font(g_strFontName, 48, FontStyle.Bold)
             Try
                 Dim rect As Rectangle
                 Dim sf As StringFormat
@@ -215,7 +215,7 @@ Partial Friend Class frmMain
                 textTop += textSize.Height + 100.0F
 
                 textFont.Dispose()
-                textFont = New Font("Arial", 32)
+                textFont = New Font(g_strFontName, 32)
 
                 textItem = My.Resources.strSpecifySeparatorSheetType
                 textSize = e.Graphics.MeasureString(textItem, textFont, textSizeF, sf)

@@ -184,9 +184,9 @@ Partial Friend Class frmMain
     End Sub
 
     Private Sub printDocument_PrintPage(ByVal sender As Object, ByVal e As System.Drawing.Printing.PrintPageEventArgs) Handles printDocument.PrintPage
-        Const PortraitAlpha As Boolean = True
+        Const SeparatorTypeSpecified As Boolean = True
 
-        If PortraitAlpha = False Then
+        If SeparatorTypeSpecified = False Then
             ' With PageScale 0.01, one unit is 0.01 inch, so 100 units is one inch.
             e.Graphics.PageUnit = GraphicsUnit.Inch
             e.Graphics.PageScale = 0.01F
@@ -195,7 +195,7 @@ Partial Friend Class frmMain
             Try
                 Dim rect As Rectangle
                 Dim sf As StringFormat
-                Dim textSizeF As SizeF
+                Dim layoutArea As SizeF
                 Dim textSize As SizeF
 
                 Dim textItem As String = My.Resources.strPreviewPageIsBlank
@@ -204,8 +204,8 @@ Partial Friend Class frmMain
                 sf.LineAlignment = StringAlignment.Near
                 sf.Alignment = StringAlignment.Center
 
-                textSizeF = New SizeF(e.PageBounds.Width * 0.85F, 200.0F)
-                textSize = e.Graphics.MeasureString(textItem, textFont, textSizeF, sf)
+                layoutArea = New SizeF(e.PageBounds.Width * 0.85F, 200.0F)
+                textSize = e.Graphics.MeasureString(textItem, textFont, layoutArea, sf)
 
                 Dim textLeft As Single = (e.PageBounds.Width - textSize.Width) / 2.0F
                 Dim textTop As Single = e.PageBounds.Height / 4
@@ -218,7 +218,7 @@ Partial Friend Class frmMain
                 textFont = New Font(g_strFontName, 32)
 
                 textItem = My.Resources.strSpecifySeparatorSheetType
-                textSize = e.Graphics.MeasureString(textItem, textFont, textSizeF, sf)
+                textSize = e.Graphics.MeasureString(textItem, textFont, layoutArea, sf)
 
                 textLeft = (e.PageBounds.Width - textSize.Width) / 2.0F
                 rect = New Rectangle(textLeft, textTop, Math.Ceiling(textSize.Width), Math.Ceiling(textSize.Height))

@@ -18,8 +18,7 @@ Public Class PatchCodeConverter
 
     Public Overrides Function ConvertFrom(ByVal context As ITypeDescriptorContext, ByVal culture As CultureInfo, ByVal value As Object) As Object
         If TypeOf value Is String Then
-            Dim s As String = CStr(value)
-            Select Case s
+            Select Case CStr(value)
                 ' The "none" name comes from resources and follows resourceCulture, while the
                 ' patch names are fixed constants.
                 Case My.Resources.strNone

@@ -94,7 +94,7 @@ Partial Friend Class frmMain
 	End Sub
 	
 	Public Sub mnuHelpAbout_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuHelpAbout.Click
-		Dim strVersion As String = GetType(Galtarix.SepSheet.frmMain).Assembly.GetName().Version.ToString()
+		Dim strVersion As String = GetType(frmMain).Assembly.GetName().Version.ToString()
 		' Replaces the {ProductVersion} placeholder in the resource text with the assembly
 		' version.
 		MessageBox.Show(My.Resources.strAboutContent.Replace("{ProductVersion}", strVersion), Me.Text)
@@ -199,7 +199,6 @@ Partial Friend Class frmMain
                 Dim textSize As SizeF
 
                 Dim textItem As String = My.Resources.strPreviewPageIsBlank
-                textSize = New SizeF(0.0F, 0.0F)
                 sf = New StringFormat(StringFormatFlags.NoClip)
                 sf.LineAlignment = StringAlignment.Near
                 sf.Alignment = StringAlignment.Center

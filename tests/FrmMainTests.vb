@@ -3,7 +3,6 @@ Imports System.IO
 <Collection("Forms")>
 Public Class FrmMainTests
 
-    ' J1
     <Fact>
     Public Sub StartsWithSixPatchesAndPatchTSelected()
         Using form As frmMain = StartForm()
@@ -14,7 +13,7 @@ Public Class FrmMainTests
         End Using
     End Sub
 
-    ' J2: both feeds draw the chosen patch, read along a line across its bars.
+    ' Both feeds draw the chosen patch, read along a line across its bars.
     <Fact>
     Public Sub PreviewDrawsChosenPatchForBothFeeds()
         Using answerer As New DialogAnswerer(), form As frmMain = StartForm()
@@ -26,7 +25,6 @@ Public Class FrmMainTests
         End Using
     End Sub
 
-    ' J3
     <Fact>
     Public Sub BarcodeIsDrawnForCaptionOnly()
         Using answerer As New DialogAnswerer(), form As frmMain = StartForm()
@@ -51,7 +49,7 @@ Public Class FrmMainTests
         End Using
     End Sub
 
-    ' J4: the print dialog, then one sheet to the printer.
+    ' The print dialog, then one sheet to the printer.
     <Fact>
     Public Sub PrintSendsOneSheetAfterTheDialog()
         Using answerer As New DialogAnswerer(), form As frmMain = StartForm()
@@ -65,7 +63,6 @@ Public Class FrmMainTests
         End Using
     End Sub
 
-    ' J5
     <Fact>
     Public Sub PrintSetupOkDrawsThePreviewAgain()
         Using answerer As New DialogAnswerer(), form As frmMain = StartForm()
@@ -81,7 +78,7 @@ Public Class FrmMainTests
         End Using
     End Sub
 
-    ' J6: no warning for the 600 dpi printer; one for a default printer under 600 dpi.
+    ' No warning for the 600 dpi printer; one for a default printer under 600 dpi.
     <Fact>
     Public Sub WarnsOnceWhenTheDefaultPrinterIsUnder600Dpi()
         Using answerer As New DialogAnswerer(), form As frmMain = StartForm()
@@ -102,14 +99,12 @@ Public Class FrmMainTests
         End Try
     End Sub
 
-    ' J7
     <Fact>
     Public Sub HelpPageIsShippedBesideTheProgram()
         Dim folder As String = AppDomain.CurrentDomain.BaseDirectory
         Assert.True(File.Exists(Path.Combine(folder, "help", "index.html")))
     End Sub
 
-    ' J8
     <Fact>
     Public Sub AboutShowsTheVersion()
         Using answerer As New DialogAnswerer(), form As frmMain = StartForm()
@@ -120,7 +115,6 @@ Public Class FrmMainTests
         End Using
     End Sub
 
-    ' J9
     <Fact>
     Public Sub ExitClosesTheWindow()
         Using form As frmMain = StartForm()

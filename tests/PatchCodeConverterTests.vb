@@ -1,6 +1,6 @@
 Public Class PatchCodeConverterTests
 
-    ' J10: every name converts to its value and back.
+    ' Every name converts to its value and back.
     <Fact>
     Public Sub PatchNamesConvertBothWays()
         Dim converter As New PatchCodeConverter()
